@@ -16,6 +16,9 @@ Public Class Form_JpgToDocConverter
             ' BeginInvoke defers the run until Load has finished, so the window is shown before
             ' the long conversion starts. The array is wrapped in an Object array so it arrives as
             ' the single JpgFiles argument.
+            ' No drop is taken until this run has finished; the window stays enabled, so closing it
+            ' still cancels the run.
+            PictureBox_Icon.AllowDrop = False
             Me.BeginInvoke(New CreateDocFromJpgs_Delegate(AddressOf CreateDocFromJpgs), New Object() {JpgFiles})
         End If
     End Sub
@@ -273,8 +276,9 @@ Public Class Form_JpgToDocConverter
         ' Get this application back to foreground because of showing Word
         Me.BringToFront()
 
-        ' Enable form
+        ' Enable form and drop
         Me.Enabled = True
+        PictureBox_Icon.AllowDrop = True
 
     End Sub
 

@@ -21,8 +21,9 @@ Public Class ConverterTests
     <Fact>
     Sub StartParametersAreConverted()
         Dim Folder As String = NewFolder()
-        Dim Result As String() = ProgramRun.Run(NewFolder(), {Picture(Folder, "a.jpg", 800, 600), Picture(Folder, "b.jpg", 600, 900)}, AddressOf LogWhenDone)
-        Assert.Equal("a.jpg: 225.0 x 168.8 pt" & vbLf & "b.jpg: 225.0 x 337.6 pt" & vbLf, Result(0).Replace(vbCr, ""))
+        Dim Result As String() = ProgramRun.Run(NewFolder(), {Picture(Folder, "a.jpg", 800, 600), Picture(Folder, "b.jpg", 600, 900)}, AddressOf DropDuringImage2AndAfter, {Picture(Folder, "c.jpg", 800, 600)})
+        ' The drop during the run is refused; the one after it makes a document of its own.
+        Assert.Equal("a.jpg: 225.0 x 168.8 pt" & vbLf & "b.jpg: 225.0 x 337.6 pt" & vbLf & "c.jpg: 225.0 x 168.8 pt" & vbLf, Result(0).Replace(vbCr, ""))
         Assert.Contains("800 x 600 zu 945 x 709", Result(1))
         Assert.Contains("600 x 900 zu 945 x 1418", Result(1))
         Assert.Contains("2 von 2 Bilder erfolgreich eingefügt", Result(1))
@@ -87,17 +88,24 @@ Public Class ConverterTests
         Return Log.Text & If(Log.BackColor = Drawing.Color.FromArgb(255, 128, 128), "Rot", "")
     End Function
 
-    ' Sets 3 columns, then delivers a drag of the files onto the icon picture as WinForms does.
+    ' Sets 3 columns, then drops the files onto the icon picture.
     Private Shared Function DropOnThreeColumns(Window As Form, Dropped As String()) As String
         Dim Log As Control = Window.Controls("TextBox_Log")
         Dim Locked As Boolean = True
         AddHandler Log.TextChanged, Sub() Locked = Locked And Not Window.Enabled
         CType(Window.Controls("NumericUpDown_Columns"), NumericUpDown).Value = 3
-        Dim Drag As New DragEventArgs(New DataObject(DataFormats.FileDrop, Dropped), 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
+        Dim Drag As DragEventArgs = Drop(Window, Dropped)
+        Return Drag.Effect.ToString & "; gesperrt " & Locked & "; danach frei " & Window.Enabled & vbLf & Log.Text
+    End Function
+
+    ' Delivers a drag of the files onto the icon picture as WinForms does: only while it takes drops.
+    Private Shared Function Drop(Window As Form, Files As String()) As DragEventArgs
+        Dim Drag As New DragEventArgs(New DataObject(DataFormats.FileDrop, Files), 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
+        If Not Window.Controls("PictureBox_Icon").AllowDrop Then Return Drag
         For Each Handler As String In {"OnDragEnter", "OnDragDrop"}
             GetType(Control).GetMethod(Handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Window.Controls("PictureBox_Icon"), {Drag})
         Next
-        Return Drag.Effect.ToString & "; gesperrt " & Locked & "; danach frei " & Window.Enabled & vbLf & Log.Text
+        Return Drag
     End Function
 
     ' The log of the program's window: the window no longer holds it once it is closed. Each run has
@@ -115,6 +123,26 @@ Public Class ConverterTests
                 End Sub
         End If
         Return If(ProgramLog.Text.Contains(" Fehler"), ProgramLog.Text, Nothing)
+    End Function
+
+    ' The log at the end report of the run of start parameters.
+    Private Shared Report As String
+
+    ' Drops the files on the icon picture once image 2 of 2 is under way, and after the end report
+    ' again until they are taken; gives the log at that report.
+    Private Shared Function DropDuringImage2AndAfter(Window As Form, Dropped As String()) As String
+        If ProgramLog Is Nothing Then
+            ProgramLog = Window.Controls("TextBox_Log")
+            AddHandler ProgramLog.TextChanged,
+                Sub()
+                    If ProgramLog.Text.TrimEnd.EndsWith("Bild 2 von 2") Then Window.BeginInvoke(New MethodInvoker(Sub() Drop(Window, Dropped)))
+                End Sub
+        End If
+        If Report Is Nothing Then
+            Report = LogWhenDone(Window, Dropped)
+            Return Nothing
+        End If
+        Return If(Drop(Window, Dropped).Effect = DragDropEffects.Copy, Report, Nothing)
     End Function
 
     Private Shared Function Value(Window As Form, Field As String) As Decimal
