@@ -130,13 +130,18 @@ Public Class Form_JpgToDocConverter
             ' Initialize file path for resized image
             Dim OutputFilePath As String = ""
 
+            ' Declared here, so that the Catch can release them if a step fails
+            Dim JpgImage As Image = Nothing
+            Dim ResizedImage As Image = Nothing
+            Dim g As Graphics = Nothing
+
             Try
 
                 ' Log
                 AddLog("Bild-Datei laden ...")
 
                 ' Load original JPG file
-                Dim JpgImage As Image = Image.FromFile(InputFilePath)
+                JpgImage = Image.FromFile(InputFilePath)
 
                 ' Calculate image size
                 Dim ImageWidth As Integer = LineWidthInCM / ColumnsCount
@@ -151,8 +156,8 @@ Public Class Form_JpgToDocConverter
                 AddLog("Auflösung von " & JpgImage.Width & " x " & JpgImage.Height & " zu " & ResizedImageWidth & " x " & ResizedImageHeight & " ändern ... ")
 
                 ' Resize image width
-                Dim ResizedImage As Image = New Bitmap(ResizedImageWidth, ResizedImageHeight)
-                Dim g As Graphics = Graphics.FromImage(ResizedImage)
+                ResizedImage = New Bitmap(ResizedImageWidth, ResizedImageHeight)
+                g = Graphics.FromImage(ResizedImage)
                 g.InterpolationMode = Drawing.Drawing2D.InterpolationMode.HighQualityBicubic
                 g.PixelOffsetMode = Drawing.Drawing2D.PixelOffsetMode.HighQuality
                 g.SmoothingMode = Drawing.Drawing2D.SmoothingMode.HighQuality
@@ -192,6 +197,8 @@ Public Class Form_JpgToDocConverter
                 DestroyObject(ResizedImage)
 
             Catch ex As Exception
+                ' Release what was made, so that the original file is not kept locked
+                DestroyObjects(New Object() {g, ResizedImage, JpgImage})
                 ' Log
                 AddLog("!!! FEHLER beim Ändern der Auflösung", True)
                 AddLog(ex.ToString)
