@@ -112,16 +112,21 @@ Public Class ConverterTests
     ' a domain, and so this field, of its own.
     Private Shared ProgramLog As Control
 
+    ' On the first call, keeps the window's log and has Action sent to the window, as a user's step
+    ' would be, whenever the log ends with Line.
+    Private Shared Sub WhenLogEndsWith(Window As Form, Line As String, Action As MethodInvoker)
+        If ProgramLog IsNot Nothing Then Return
+        ProgramLog = Window.Controls("TextBox_Log")
+        AddHandler ProgramLog.TextChanged,
+            Sub()
+                If ProgramLog.Text.TrimEnd.EndsWith(Line) Then Window.BeginInvoke(Action)
+            End Sub
+    End Sub
+
     ' Closes the window, as a user would, once image 2 of 4 is under way, and gives the log at the
     ' end report.
     Private Shared Function CloseDuringImage2(Window As Form, Dropped As String()) As String
-        If ProgramLog Is Nothing Then
-            ProgramLog = Window.Controls("TextBox_Log")
-            AddHandler ProgramLog.TextChanged,
-                Sub()
-                    If ProgramLog.Text.TrimEnd.EndsWith("Bild 2 von 4") Then Window.BeginInvoke(New MethodInvoker(AddressOf Window.Close))
-                End Sub
-        End If
+        WhenLogEndsWith(Window, "Bild 2 von 4", AddressOf Window.Close)
         Return If(ProgramLog.Text.Contains(" Fehler"), ProgramLog.Text, Nothing)
     End Function
 
@@ -131,13 +136,7 @@ Public Class ConverterTests
     ' Drops the files on the icon picture once image 2 of 2 is under way, and after the end report
     ' again until they are taken; gives the log at that report.
     Private Shared Function DropDuringImage2AndAfter(Window As Form, Dropped As String()) As String
-        If ProgramLog Is Nothing Then
-            ProgramLog = Window.Controls("TextBox_Log")
-            AddHandler ProgramLog.TextChanged,
-                Sub()
-                    If ProgramLog.Text.TrimEnd.EndsWith("Bild 2 von 2") Then Window.BeginInvoke(New MethodInvoker(Sub() Drop(Window, Dropped)))
-                End Sub
-        End If
+        WhenLogEndsWith(Window, "Bild 2 von 2", Sub() Drop(Window, Dropped))
         If Report Is Nothing Then
             Report = LogWhenDone(Window, Dropped)
             Return Nothing
