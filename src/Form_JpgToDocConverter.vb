@@ -23,7 +23,7 @@ Public Class Form_JpgToDocConverter
         End If
     End Sub
 
-    Private Sub Form_JpgToDocConverter_Closed(sender As Object, e As EventArgs) Handles Me.Closing
+    Private Sub Form_JpgToDocConverter_Closing(sender As Object, e As EventArgs) Handles Me.Closing
         ' Read by the conversion loop after each image. It can only fire mid-run because AddLog
         ' calls DoEvents.
         Cancle = True
