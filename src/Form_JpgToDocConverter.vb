@@ -72,9 +72,8 @@ Public Class Form_JpgToDocConverter
 
         ' Calculate
         Dim PixelPerCM As Double = Resolution / 2.54 ' pixel per inch (2.54 centimetres)
-        ' Despite its name this is a pixel count: the pixels that fit in 16 cm. At 300 DPI that is
-        ' 300 / 2.54 * 16 ≈ 1889.76 px.
-        Dim LineWidthInCM As Double = PixelPerCM * 16 ' 16 cm max width of Word textbox
+        ' The pixels that fit in 16 cm. At 300 DPI that is 300 / 2.54 * 16 ≈ 1889.76 px.
+        Dim LineWidthInPixels As Double = PixelPerCM * 16 ' 16 cm max width of Word textbox
 
         ' Log
         AddLog("Word-Anwendung starten ...")
@@ -144,7 +143,7 @@ Public Class Form_JpgToDocConverter
                 JpgImage = Image.FromFile(InputFilePath)
 
                 ' Calculate image size
-                Dim ImageWidth As Integer = LineWidthInCM / ColumnsCount
+                Dim ImageWidth As Integer = LineWidthInPixels / ColumnsCount
                 ' The same ratio is applied to width and height to keep the aspect ratio. Example:
                 ' 300 DPI and 2 columns give an ImageWidth of 945, so a 4000 x 3000 image becomes
                 ' 945 x 709.
