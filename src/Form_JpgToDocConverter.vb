@@ -2,7 +2,7 @@ Public Class Form_JpgToDocConverter
 
     Public Delegate Sub CreateDocFromJpgs_Delegate(JpgFiles() As String)
 
-    Private Cancle As Boolean = False
+    Private Cancel As Boolean = False
     Private WordApp As Microsoft.Office.Interop.Word.Application = Nothing
     Private LogString As New Text.StringBuilder
     Private LogDefaultBackColor As Color = Color.Black
@@ -26,7 +26,7 @@ Public Class Form_JpgToDocConverter
     Private Sub Form_JpgToDocConverter_Closing(sender As Object, e As EventArgs) Handles Me.Closing
         ' Read by the conversion loop after each image. It can only fire mid-run because AddLog
         ' calls DoEvents.
-        Cancle = True
+        Cancel = True
     End Sub
 
     Private Sub PictureBox_Icon_DragEnter(sender As Object, e As DragEventArgs) Handles PictureBox_Icon.DragEnter
@@ -260,7 +260,7 @@ Public Class Form_JpgToDocConverter
             If Success Then FileCount += 1
 
             ' Break?
-            If Cancle Then
+            If Cancel Then
                 Exit For
             End If
 
